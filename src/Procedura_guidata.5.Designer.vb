@@ -1,0 +1,55 @@
+Partial Class Procedura_guidata
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents numIN7inizioScala As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label155 As System.Windows.Forms.Label
+    Friend WithEvents Label156 As System.Windows.Forms.Label
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents cmbIN7filtro As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbIN7rej As System.Windows.Forms.ComboBox
+    Friend WithEvents Label157 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents lblTestIN3 As System.Windows.Forms.Label
+    Friend WithEvents lblTestIN2 As System.Windows.Forms.Label
+    Friend WithEvents txtTestIN4fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN4inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents lblTestIN4 As System.Windows.Forms.Label
+    Friend WithEvents pbIN4fault As System.Windows.Forms.PictureBox
+    Friend WithEvents txtTestIN3fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN3inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents pbIN3fault As System.Windows.Forms.PictureBox
+    Friend WithEvents txtTestIN2fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN2inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents pbIN2fault As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTestIN7 As System.Windows.Forms.Label
+    Friend WithEvents lblTestIN6 As System.Windows.Forms.Label
+    Friend WithEvents txtTestIN8fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN8inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents lblTestIN8 As System.Windows.Forms.Label
+    Friend WithEvents pbIN8fault As System.Windows.Forms.PictureBox
+    Friend WithEvents txtTestIN7fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN7inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents pbIN7fault As System.Windows.Forms.PictureBox
+    Friend WithEvents txtTestIN6fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN6inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents pbIN6fault As System.Windows.Forms.PictureBox
+    Friend WithEvents txtTestIN5fondoScala As System.Windows.Forms.TextBox
+    Friend WithEvents txtTestIN5inizioScala As System.Windows.Forms.TextBox
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents lblTestIN5 As System.Windows.Forms.Label
+    Friend WithEvents pbIN5fault As System.Windows.Forms.PictureBox
+    Friend WithEvents txtIN8 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN7 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtIN1 As System.Windows.Forms.TextBox
+End Class
