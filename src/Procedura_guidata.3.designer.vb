@@ -48,7 +48,7 @@ Partial Class Procedura_guidata
     Friend WithEvents Label86 As System.Windows.Forms.Label
     Friend WithEvents Label41 As System.Windows.Forms.Label
     Friend WithEvents cmbIN2tipo As System.Windows.Forms.ComboBox
-    Friend WithEvents gbIN2 As Controlli.DratefenGroupBox
+    Friend WithEvents gbIN2 As EasyZC8AI.DratefenGroupBox
     Friend WithEvents numIN2high As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblIN2fineScala As System.Windows.Forms.Label
     Friend WithEvents numIN2fineScala As System.Windows.Forms.NumericUpDown
@@ -65,7 +65,7 @@ Partial Class Procedura_guidata
     Friend WithEvents Label73 As System.Windows.Forms.Label
     Friend WithEvents Label40 As System.Windows.Forms.Label
     Friend WithEvents cmbIN3tipo As System.Windows.Forms.ComboBox
-    Friend WithEvents gbIN3 As Controlli.DratefenGroupBox
+    Friend WithEvents gbIN3 As EasyZC8AI.DratefenGroupBox
     Friend WithEvents numIN3high As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblIN3fineScala As System.Windows.Forms.Label
     Friend WithEvents numIN3fineScala As System.Windows.Forms.NumericUpDown

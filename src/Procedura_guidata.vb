@@ -456,8 +456,337 @@ Partial Public Class Procedura_guidata
         Return Int(pend * 10000 + qx)
     End Function
 
-    Private Sub HelpToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub HelpToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem1.Click
         showHelp()
+    End Sub
+
+    Private Sub showHelp()
+        MsgBox("1. Connection: choose the port, then search the instrument automatically, or by baud, parity and address, or go on offline." & vbCrLf &
+               "2. Menu: start a new configuration, modify one loaded from the instrument or a file, or test the instrument." & vbCrLf &
+               "3. IN1-IN8: the type of each input (V or mA), its scale start and end, and the values shown at start and end." & vbCrLf &
+               "4. Protocol: On changes the instrument's address, baud, parity and response delay when the configuration is sent." & vbCrLf &
+               "5. Send: write the configuration to the instrument, then save it to a file." & vbCrLf &
+               "6. Several instruments: send the configuration to a range of addresses, or clone it to one." & vbCrLf &
+               "7. Test: read the value and the fault of each input.", MsgBoxStyle.Information, "Help")
+    End Sub
+
+    ' Controls of each input; index n is input n+1, as in the scale arrays.
+    Private cmbINtipo() As ComboBox
+    Private numINlow(), numINhigh() As NumericUpDown
+
+    ' Set by btnStopRicAut to end the automatic search.
+    Private stopRicerca As Boolean
+
+    ' Register factor of each input column of getCfg: scale start and end go in mV or uA.
+    Private ReadOnly fattore As Double() = {1, 1000, 1000, 1, 1}
+
+    Private Sub Procedura_guidata_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ReDim inVinizioScala(7)
+        ReDim inVfineScala(7)
+        cmbINtipo = {cmbIN1tipo, cmbIN2tipo, cmbIN3tipo, cmbIN4tipo, cmbIN5tipo, cmbIN6tipo, cmbIN7tipo, cmbIN8tipo}
+        numINlow = {numIN1low, numIN2low, numIN3low, numIN4low, numIN5low, numIN6low, numIN7low, numIN8low}
+        numINhigh = {numIN1convHigh, numIN2high, numIN3high, numIN4high, numIN5high, numIN6high, numIN7high, numIN8high}
+        cmbModbusCom.Items.AddRange(IO.Ports.SerialPort.GetPortNames())
+        cmbModbusBaud.SelectedIndex = 1
+        cmbModbusParity.SelectedIndex = 0
+        nuovaCfg()
+    End Sub
+
+    ''' <summary>
+    ''' The configuration as rows of five numbers: rows 0-7 are the inputs (type index, scale start,
+    ''' scale end, low, high), row 8 the protocol (cmbMBon index, address, baud index, parity index,
+    ''' response delay in ms).
+    ''' </summary>
+    Friend Function getCfg() As Double(,)
+        Dim c(8, 4) As Double
+        For i = 0 To 7
+            c(i, 0) = cmbINtipo(i).SelectedIndex
+            c(i, 1) = inVinizioScala(i)
+            c(i, 2) = inVfineScala(i)
+            c(i, 3) = numINlow(i).Value
+            c(i, 4) = numINhigh(i).Value
+        Next
+        c(8, 0) = cmbMBon.SelectedIndex
+        c(8, 1) = NumericUpDownModbusNewAddr.Value
+        c(8, 2) = ComboBoxNewBaud.SelectedIndex
+        c(8, 3) = ComboBoxNewParity.SelectedIndex
+        c(8, 4) = NumericUpDownModbusDelayResponse.Value
+        Return c
+    End Function
+
+    ''' <summary>Shows the configuration c, rows as in getCfg, on the input and protocol pages.</summary>
+    Friend Sub setCfg(c As Double(,))
+        enChange = False
+        For i = 0 To 7
+            cmbINtipo(i).SelectedIndex = c(i, 0)
+            inVinizioScala(i) = c(i, 1)
+            inVfineScala(i) = c(i, 2)
+            numINlow(i).Value = c(i, 3)
+            numINhigh(i).Value = c(i, 4)
+        Next
+        NumericUpDownModbusNewAddr.Value = c(8, 1)
+        ComboBoxNewBaud.SelectedIndex = c(8, 2)
+        ComboBoxNewParity.SelectedIndex = c(8, 3)
+        NumericUpDownModbusDelayResponse.Value = c(8, 4)
+        setStato3()
+        setStato4()
+        setStato5()
+        setStato13()
+        ' Set after the setStato calls, so that enChange lets its handler run.
+        cmbMBon.SelectedIndex = c(8, 0)
+    End Sub
+
+    ''' <summary>
+    ''' New configuration: every input V, 0..10, low 0, high 10000; protocol Off, address 1, 9600,
+    ''' None, delay 0.
+    ''' </summary>
+    Friend Sub nuovaCfg()
+        Dim c(8, 4) As Double
+        For i = 0 To 7
+            c(i, 2) = 10
+            c(i, 4) = 10000
+        Next
+        c(8, 1) = 1
+        c(8, 2) = 1
+        setCfg(c)
+    End Sub
+
+    ''' <summary>
+    ''' Loads a configuration file: a line for each row of getCfg, its five numbers split by ";" in
+    ''' the invariant culture. A file that cannot be read or parsed raises an error before anything
+    ''' changes.
+    ''' </summary>
+    Friend Sub caricaFile(nome As String)
+        Dim righe = IO.File.ReadAllLines(nome), c(8, 4) As Double
+        For i = 0 To 8
+            Dim v = righe(i).Split(";"c)
+            If v.Length <> 5 Then Throw New FormatException("Line " & (i + 1) & " of the file is broken")
+            For k = 0 To 4
+                c(i, k) = Double.Parse(v(k), Globalization.CultureInfo.InvariantCulture)
+            Next
+        Next
+        setCfg(c)
+    End Sub
+
+    Friend Sub salvaFile(nome As String)
+        Dim c = getCfg()
+        IO.File.WriteAllLines(nome, Enumerable.Range(0, 9).Select(Function(i) String.Join(";", Enumerable.Range(0, 5).Select(Function(k) c(i, k).ToString(Globalization.CultureInfo.InvariantCulture)))))
+    End Sub
+
+    ''' <summary>The port of the connection page, at its baud and parity.</summary>
+    Private Function apri() As ModbusMaster
+        Return New ModbusMaster(cmbModbusCom.Text, cmbModbusBaud.Text, {IO.Ports.Parity.None, IO.Ports.Parity.Even, IO.Ports.Parity.Odd}(cmbModbusParity.SelectedIndex))
+    End Function
+
+    ''' <summary>True when an instrument answers at the port, baud, parity and address chosen.</summary>
+    Friend Function ricercaMan() As Boolean
+        Try
+            Using mb = apri()
+                mb.ReadRegisters(numModbusAddr.Value, 0, 1)
+            End Using
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Tries each address, then each baud, then each parity (address outermost) on the connection
+    ''' controls, until an instrument answers there. False when none answered or on stop.
+    ''' </summary>
+    Friend Function ricercaAut() As Boolean
+        stopRicerca = False
+        For addr = 1 To 247
+            pBarRicercaAut.Value = addr
+            For baud = 0 To cmbModbusBaud.Items.Count - 1
+                For parity = 0 To cmbModbusParity.Items.Count - 1
+                    Application.DoEvents()
+                    If stopRicerca Then Return False
+                    numModbusAddr.Value = addr
+                    cmbModbusBaud.SelectedIndex = baud
+                    cmbModbusParity.SelectedIndex = parity
+                    If ricercaMan() Then Return True
+                Next
+            Next
+        Next
+        Return False
+    End Function
+
+    ''' <summary>Reads the configuration from the instrument at the connection address.</summary>
+    Friend Sub leggiStrum()
+        Dim c = getCfg(), r, p As Integer()
+        pBar2.Value = 0
+        Using mb = apri()
+            r = mb.ReadRegisters(numModbusAddr.Value, 0, 40)
+            pBar2.Value = 1
+            p = mb.ReadRegisters(numModbusAddr.Value, 72, 4)
+            pBar2.Value = 2
+        End Using
+        For i = 0 To 7
+            For k = 0 To 4
+                c(i, k) = r(8 * k + i) / fattore(k)
+            Next
+        Next
+        For k = 1 To 4
+            c(8, k) = p(k - 1)
+        Next
+        setCfg(c)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the configuration to the instrument at addr: registers 0-71, then the protocol block
+    ''' when protocollo is True, after which the connection follows the new address.
+    ''' </summary>
+    Friend Sub inviaStrum(addr As Integer, protocollo As Boolean)
+        Dim c = getCfg(), reg(71) As Integer
+        For i = 0 To 7
+            For k = 0 To 4
+                reg(8 * k + i) = c(i, k) * fattore(k)
+            Next
+            Dim b = scaleBegin(c(i, 4), c(i, 3), c(i, 2) * 1000, c(i, 1) * 1000)
+            Dim e = scaleEnd(c(i, 4), c(i, 3), c(i, 2) * 1000, c(i, 1) * 1000)
+            reg(40 + 2 * i) = b >> 16
+            reg(41 + 2 * i) = b
+            reg(56 + 2 * i) = e >> 16
+            reg(57 + 2 * i) = e
+        Next
+        pBar3.Value = 0
+        Using mb = apri()
+            mb.WriteRegisters(addr, 0, reg)
+            pBar3.Value = 1
+            If protocollo Then
+                mb.WriteRegisters(addr, 72, New Integer() {c(8, 1), c(8, 2), c(8, 3), c(8, 4)})
+                numModbusAddr.Value = c(8, 1)
+            End If
+            pBar3.Value = 2
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Writes the configuration, protocol block left out, to every address from da to a, and
+    ''' returns those that did not answer.
+    ''' </summary>
+    Friend Function inviaMult(da As Integer, a As Integer) As String
+        Dim mancanti As New List(Of Integer)
+        pBarMult.Maximum = a - da + 1
+        For addr = da To a
+            Try
+                inviaStrum(addr, False)
+            Catch ex As TimeoutException
+                mancanti.Add(addr)
+            End Try
+            pBarMult.Value = addr - da + 1
+        Next
+        Return String.Join(", ", mancanti)
+    End Function
+
+    ''' <summary>Reads each input's measured value and the status bits into the test page.</summary>
+    Friend Sub leggiTest()
+        Dim r As Integer()
+        pBarReading.Value = 0
+        Using mb = apri()
+            r = mb.ReadRegisters(numModbusAddr.Value, 100, 17)
+        End Using
+        pBarReading.Value = 1
+        Dim txt = {txtIN1, txtIN2, txtIN3, txtIN4, txtIN5, txtIN6, txtIN7, txtIN8}
+        Dim pb = {pbIN1fault, pbIN2fault, pbIN3fault, pbIN4fault, pbIN5fault, pbIN6fault, pbIN7fault, pbIN8fault, pbErrInt}
+        For i = 0 To 8
+            pb(i).Visible = ((r(16) >> i) And 1) = 1
+            If i < 8 Then txt(i).Text = (r(2 * i) << 16 Or (r(2 * i + 1) And &HFFFF)) / 1000
+        Next
+    End Sub
+
+    ''' <summary>Runs a file or instrument job; an error ends it with a message. True when it ran through.</summary>
+    Private Function esegui(lavoro As Action) As Boolean
+        Try
+            lavoro()
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Return False
+        End Try
+    End Function
+
+    Private Sub TabPage35_Click(sender As Object, e As EventArgs) Handles TabPage35.Click
+        tabControl.SelectedTab = TabPage30
+    End Sub
+
+    Private Sub btnOffline_Click(sender As Object, e As EventArgs) Handles btnOffline.Click, ButtonTornaMenuCfg.Click
+        tabControl.SelectedTab = TabPage27
+    End Sub
+
+    Private Sub btnRicercaMan_Click(sender As Object, e As EventArgs) Handles btnRicercaMan.Click
+        If ricercaMan() Then
+            tabControl.SelectedTab = TabPage27
+        Else
+            MsgBox("No instrument answered on " & cmbModbusCom.Text, MsgBoxStyle.Exclamation)
+        End If
+    End Sub
+
+    Private Sub btnRicercaAut_Click(sender As Object, e As EventArgs) Handles btnRicercaAut.Click
+        tabControl.SelectedTab = TabPage31
+        If ricercaAut() Then
+            tabControl.SelectedTab = TabPage27
+        Else
+            If Not stopRicerca Then MsgBox("No instrument answered on " & cmbModbusCom.Text, MsgBoxStyle.Exclamation)
+            tabControl.SelectedTab = TabPage30
+        End If
+    End Sub
+
+    Private Sub btnStopRicAut_Click(sender As Object, e As EventArgs) Handles btnStopRicAut.Click
+        stopRicerca = True
+    End Sub
+
+    Private Sub btnNuovaCfg_Click(sender As Object, e As EventArgs) Handles btnNuovaCfg.Click
+        nuovaCfg()
+        tabControl.SelectedTab = TabPage2
+    End Sub
+
+    Private Sub btnModCfg_Click(sender As Object, e As EventArgs) Handles btnModCfg.Click
+        tabControl.SelectedTab = TabPage28
+    End Sub
+
+    Private Sub btnLoadFile_Click(sender As Object, e As EventArgs) Handles btnLoadFile.Click
+        Using dlg As New OpenFileDialog
+            If dlg.ShowDialog() = DialogResult.OK AndAlso esegui(Sub() caricaFile(dlg.FileName)) Then tabControl.SelectedTab = TabPage2
+        End Using
+    End Sub
+
+    Private Sub btnLoadStrum_Click(sender As Object, e As EventArgs) Handles btnLoadStrum.Click
+        If esegui(AddressOf leggiStrum) Then tabControl.SelectedTab = TabPage2
+    End Sub
+
+    Private Sub cmbMBon_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbMBon.SelectedIndexChanged
+        If Not enChange Then Exit Sub
+        DratefenGroupBoxProtocol.Enabled = cmbMBon.SelectedIndex = 1
+    End Sub
+
+    Private Sub Btn_InviaCfg_Click(sender As Object, e As EventArgs) Handles Btn_InviaCfg.Click
+        tabControl.SelectedTab = TabPage29
+    End Sub
+
+    Private Sub btnChangeCfg_Click(sender As Object, e As EventArgs) Handles btnChangeCfg.Click
+        tabControl.SelectedTab = TabPage2
+    End Sub
+
+    Private Sub btnSendStrum_Click(sender As Object, e As EventArgs) Handles btnSendStrum.Click
+        If esegui(Sub() inviaStrum(numModbusAddr.Value, cmbMBon.SelectedIndex = 1)) Then tabControl.SelectedTab = TabPage26
+    End Sub
+
+    Private Sub btnSaveCfgFile_Click(sender As Object, e As EventArgs) Handles btnSaveCfgFile.Click
+        Using dlg As New SaveFileDialog
+            If dlg.ShowDialog() = DialogResult.OK Then esegui(Sub() salvaFile(dlg.FileName))
+        End Using
+    End Sub
+
+    Private Sub btnSendMultipleStrum_Click(sender As Object, e As EventArgs) Handles btnSendMultipleStrum.Click, btn_sendClone.Click
+        Dim da = If(sender Is btn_sendClone, numAddrSendMult.Value, numModbusAddr.Value), mancanti = ""
+        If esegui(Sub() mancanti = inviaMult(da, numAddrSendMult.Value)) Then MsgBox(If(mancanti = "", "Configuration sent", "No answer from address " & mancanti))
+    End Sub
+
+    Private Sub btnTestCfg_Click(sender As Object, e As EventArgs) Handles btnTestCfg.Click
+        tabControl.SelectedTab = TabPage33
+        esegui(AddressOf leggiTest)
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
