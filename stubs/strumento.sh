@@ -7,7 +7,7 @@
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
 PORTA=${PORTA:-/dev/ttyUSB0}
-dotnet build "$here" -o "$here/bin" -nologo -v q >/dev/null
+dotnet build "$here" -o "$here/bin" -nologo -v q
 gcc -shared -fPIC -o "$here/bin/shim.so" "$here/shim.c" -ldl
 rm -f "$here/bin/pty"
 socat pty,raw,echo=0,link="$PORTA" pty,raw,echo=0,link="$here/bin/pty" &

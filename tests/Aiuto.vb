@@ -1,4 +1,4 @@
-' The tests share one form thread at a time and the one stand-in that the test command starts.
+' The tests run one at a time: they share the one stand-in that the test command starts.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Module Aiuto

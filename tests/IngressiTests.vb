@@ -1,22 +1,27 @@
 Public Class IngressiTests
+    ''' <summary>Type combo, scale start and scale end of each input.</summary>
+    Private Shared Function ingressi(f As Procedura_guidata) As (tipo As ComboBox(), iniz As NumericUpDown(), fine As NumericUpDown())
+        Return ({f.cmbIN1tipo, f.cmbIN2tipo, f.cmbIN3tipo, f.cmbIN4tipo, f.cmbIN5tipo, f.cmbIN6tipo, f.cmbIN7tipo, f.cmbIN8tipo},
+                {f.numIN1inizioScala, f.numIN2inizioScala, f.numIN3inizioScala, f.numIN4inizioScala, f.numIN5inizioScala, f.numIN6inizioScala, f.numIN7inizioScala, f.numIN8inizioScala},
+                {f.numIN1fineScala, f.numIN2fineScala, f.numIN3fineScala, f.numIN4fineScala, f.numIN5fineScala, f.numIN6fineScala, f.numIN7fineScala, f.numIN8fineScala})
+    End Function
+
     <Fact>
     Sub TipoIngresso_mostraUnitaEIntervalloELimita()
         Using f = nuovoForm()
-            Dim tipo = {f.cmbIN1tipo, f.cmbIN2tipo, f.cmbIN3tipo, f.cmbIN4tipo, f.cmbIN5tipo, f.cmbIN6tipo, f.cmbIN7tipo, f.cmbIN8tipo}
-            Dim iniz = {f.numIN1inizioScala, f.numIN2inizioScala, f.numIN3inizioScala, f.numIN4inizioScala, f.numIN5inizioScala, f.numIN6inizioScala, f.numIN7inizioScala, f.numIN8inizioScala}
-            Dim fine = {f.numIN1fineScala, f.numIN2fineScala, f.numIN3fineScala, f.numIN4fineScala, f.numIN5fineScala, f.numIN6fineScala, f.numIN7fineScala, f.numIN8fineScala}
+            Dim i = ingressi(f)
             Dim unita = {f.lblIN1fineScala, f.lblIN2fineScala, f.lblIN3fineScala, f.lblIN4fineScala, f.lblIN5fineScala, f.lblIN6fineScala, f.lblIN7fineScala, f.lblIN8fineScala}
             For n = 0 To 7
-                iniz(n).Value = -5
-                tipo(n).SelectedIndex = 1
+                i.iniz(n).Value = -5
+                i.tipo(n).SelectedIndex = 1
                 Assert.Equal("mA", unita(n).Text)
-                Assert.Equal({0D, 20D, 0D}, {fine(n).Minimum, fine(n).Maximum, iniz(n).Value})
-                fine(n).Value = 15
-                tipo(n).SelectedIndex = 0
+                Assert.Equal({0D, 20D, 0D}, {i.fine(n).Minimum, i.fine(n).Maximum, i.iniz(n).Value})
+                i.fine(n).Value = 15
+                i.tipo(n).SelectedIndex = 0
                 Assert.Equal("V", unita(n).Text)
-                Assert.Equal({-10D, 10D, 10D}, {iniz(n).Minimum, iniz(n).Maximum, fine(n).Value})
-                tipo(n).SelectedIndex = 1
-                Assert.Equal(15D, fine(n).Value)
+                Assert.Equal({-10D, 10D, 10D}, {i.iniz(n).Minimum, i.iniz(n).Maximum, i.fine(n).Value})
+                i.tipo(n).SelectedIndex = 1
+                Assert.Equal(15D, i.fine(n).Value)
             Next
         End Using
     End Sub
@@ -24,17 +29,15 @@ Public Class IngressiTests
     <Fact>
     Sub ScalaIngresso_memorizzaEPortaInizioAllaFine()
         Using f = nuovoForm()
-            Dim tipo = {f.cmbIN1tipo, f.cmbIN2tipo, f.cmbIN3tipo, f.cmbIN4tipo, f.cmbIN5tipo, f.cmbIN6tipo, f.cmbIN7tipo, f.cmbIN8tipo}
-            Dim iniz = {f.numIN1inizioScala, f.numIN2inizioScala, f.numIN3inizioScala, f.numIN4inizioScala, f.numIN5inizioScala, f.numIN6inizioScala, f.numIN7inizioScala, f.numIN8inizioScala}
-            Dim fine = {f.numIN1fineScala, f.numIN2fineScala, f.numIN3fineScala, f.numIN4fineScala, f.numIN5fineScala, f.numIN6fineScala, f.numIN7fineScala, f.numIN8fineScala}
+            Dim i = ingressi(f)
             For n = 0 To 7
-                iniz(n).Value = 1.5
-                fine(n).Value = 4
+                i.iniz(n).Value = 1.5
+                i.fine(n).Value = 4
                 Assert.Equal({1.5, 4}, {f.getCfg()(n, 1), f.getCfg()(n, 2)})
-                fine(n).Value = 2
-                iniz(n).Value = 5
-                tipo(n).SelectedIndex = 1
-                Assert.Equal({2D, 2D}, {iniz(n).Value, fine(n).Value})
+                i.fine(n).Value = 2
+                i.iniz(n).Value = 5
+                i.tipo(n).SelectedIndex = 1
+                Assert.Equal({2D, 2D}, {i.iniz(n).Value, i.fine(n).Value})
             Next
         End Using
     End Sub

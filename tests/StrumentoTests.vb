@@ -26,7 +26,7 @@ Public Class StrumentoTests
             f.btnRicercaAut.PerformClick()
             Assert.Same(f.TabPage27, f.tabControl.SelectedTab)
             Assert.Equal({2, 0, 0}, {CInt(f.numModbusAddr.Value), f.cmbModbusBaud.SelectedIndex, f.cmbModbusParity.SelectedIndex})
-            Using t As New Windows.Forms.Timer With {.Interval = 500, .Enabled = True}
+            Using t As New Timer With {.Interval = 500, .Enabled = True}
                 AddHandler t.Tick, Sub() f.btnStopRicAut.PerformClick()
                 f.cmbModbusCom.Text = "/dev/null"
                 f.tabControl.SelectedTab = f.TabPage30
