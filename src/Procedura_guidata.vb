@@ -598,11 +598,11 @@ Partial Public Class Procedura_guidata
         stopRicerca = False
         For addr = 1 To 247
             pBarRicercaAut.Value = addr
+            numModbusAddr.Value = addr
             For baud = 0 To cmbModbusBaud.Items.Count - 1
                 For parity = 0 To cmbModbusParity.Items.Count - 1
                     Application.DoEvents()
                     If stopRicerca Then Return False
-                    numModbusAddr.Value = addr
                     cmbModbusBaud.SelectedIndex = baud
                     cmbModbusParity.SelectedIndex = parity
                     If ricercaMan() Then Return True
